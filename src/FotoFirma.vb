@@ -110,7 +110,7 @@ Public Class FotoFirma
                 Me.Pulsanti(False)
                 Dim client As New System.Net.WebClient()
                 Try
-                    strResponse = client.DownloadString("https://www.firmetablet.example/firme/" & Uri.EscapeDataString(My.Settings.Tablet) & ".txt")
+                    strResponse = client.DownloadString(My.Settings.TabletServer & Uri.EscapeDataString(My.Settings.Tablet) & ".txt")
                     data = Convert.FromBase64String(strResponse)
                 Catch ex As Exception
                     Me.msgW.Visible = False

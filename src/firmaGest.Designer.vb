@@ -32,7 +32,7 @@ Partial Class FirmaGest
         Me.btnLum0 = New System.Windows.Forms.PictureBox
         Me.tbContr = New System.Windows.Forms.TrackBar
         Me.tbLum = New System.Windows.Forms.TrackBar
-        Me.SjsShape1 = New FotoFirmaMCTC.SjsShape
+        Me.SjsShape1 = New FotoFirmaMCTC.VelvanorShape
         Me.Imgd = New System.Windows.Forms.PictureBox
         Me.MsgW = New System.Windows.Forms.Button
         Me.Pbe.SuspendLayout()
@@ -205,7 +205,7 @@ Partial Class FirmaGest
     Friend WithEvents Pbe As System.Windows.Forms.Panel
     Friend WithEvents Pbi As System.Windows.Forms.PictureBox
     Friend WithEvents help As System.Windows.Forms.Label
-    Friend WithEvents SjsShape1 As FotoFirmaMCTC.SjsShape
+    Friend WithEvents SjsShape1 As FotoFirmaMCTC.VelvanorShape
     Friend WithEvents Imgd As System.Windows.Forms.PictureBox
     Friend WithEvents SalvaP As System.Windows.Forms.Button
     Friend WithEvents EsciP As System.Windows.Forms.Button
