@@ -4,11 +4,12 @@ Public Class StartTests
     <Fact>
     Sub MainFormShowsVersionAndDemoWithoutKey()
         MySettings.Default.Key = 0
-        Dim main = MyProject.Forms.FotoFirma
-        main.Show()
-        Assert.True(PumpUntil(Function() main.Text.EndsWith("(demo)")))
-        Assert.Equal("Foto e Firma per MCTC versione 1.0 (demo)", main.Text)
-        Assert.True(Demo)
-        main.Dispose()
+        Dim main = OpenMain()
+        Try
+            Assert.Equal("Foto e Firma per MCTC versione 1.0 (demo)", main.Text)
+            Assert.True(Demo)
+        Finally
+            main.Dispose()
+        End Try
     End Sub
 End Class

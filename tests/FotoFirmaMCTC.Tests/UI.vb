@@ -5,7 +5,7 @@ Imports System.Reflection
 
 Module UI
     ''' <summary>
-    ''' Pumps messages until the condition holds or ten seconds pass.
+    ''' Pumps messages until the condition holds or the seconds pass.
     ''' </summary>
     Function PumpUntil(condition As Func(Of Boolean), Optional seconds As Integer = 10) As Boolean
         Dim limit As Date = Date.Now.AddSeconds(seconds)
@@ -17,13 +17,9 @@ Module UI
         Loop
     End Function
 
-    Sub Pump(ms As Integer)
-        Dim limit As Date = Date.Now.AddMilliseconds(ms)
-        PumpUntil(Function() Date.Now > limit)
-    End Sub
-
     ''' <summary>
-    ''' Answers every modal dialog that opens while the action runs, in order, with the handlers given.
+    ''' Answers the modal dialogs that open while the action runs, in order, with the handlers given,
+    ''' and returns them all.
     ''' </summary>
     Function WithDialogs(action As Action, ParamArray handlers As Action(Of Form)()) As List(Of Form)
         Dim seen As New List(Of Form)
@@ -32,7 +28,12 @@ Module UI
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                        If f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f) Then
                                            seen.Add(f)
-                                           If seen.Count <= handlers.Length Then handlers(seen.Count - 1)(f)
+                                           ' Answered from the dialog's own message loop, so that a
+                                           ' dialog it opens is seen too.
+                                           If seen.Count <= handlers.Length Then
+                                               Dim handler = handlers(seen.Count - 1)
+                                               f.BeginInvoke(Sub() handler(f))
+                                           End If
                                        End If
                                    Next
                                End Sub
@@ -52,5 +53,50 @@ Module UI
         Return CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f))
     End Function
 
-    ReadOnly CloseIt As Action(Of Form) = Sub(f) f.Close()
+    Public ReadOnly CloseIt As Action(Of Form) = Sub(f) f.Close()
+
+    ''' <summary>
+    ''' Answers a file dialog with the file given, as a user typing its name and pressing the button.
+    ''' </summary>
+    Function ChooseFile(dialog As FileDialog, file As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim field = Function(name As String) GetType(FileDialog).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)
+                   CType(field("fileNameComboBox"), ComboBox).Text = file
+                   CType(field("openSaveButton"), Button).PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' Raises a control's event as the user's action does, through its protected On... method.
+    ''' </summary>
+    Sub Raise(control As Control, method As String, e As EventArgs)
+        control.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Shows the main form as the program does, through My.Forms, and waits until it is shown.
+    ''' </summary>
+    Function OpenMain() As FotoFirma
+        Dim main = FotoFirmaMCTC.My.MyProject.Forms.FotoFirma
+        main.Show()
+        PumpUntil(Function() main.Tag IsNot Nothing AndAlso main.Text.StartsWith(main.Tag.ToString))
+        Return main
+    End Function
+
+    ''' <summary>
+    ''' A picture file of the size given, in a new folder, with a gradient so that changes show.
+    ''' </summary>
+    Function PictureFile(width As Integer, height As Integer, Optional name As String = "picture.png") As String
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "fotofirma-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Using bmp As New Bitmap(width, height)
+            For y = 0 To height - 1
+                For x = 0 To width - 1
+                    bmp.SetPixel(x, y, Color.FromArgb(60 + 120 * x \ width, 60 + 120 * y \ height, 100))
+                Next
+            Next
+            bmp.Save(IO.Path.Combine(folder, name), Imaging.ImageFormat.Png)
+        End Using
+        Return IO.Path.Combine(folder, name)
+    End Function
 End Module
