@@ -23,6 +23,7 @@ Module UI
     ''' </summary>
     Function WithDialogs(action As Action, ParamArray handlers As Action(Of Form)()) As List(Of Form)
         Dim seen As New List(Of Form)
+        Dim failure As Exception = Nothing
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -30,10 +31,17 @@ Module UI
                                            seen.Add(f)
                                            ' Answered from the dialog's own message loop, so that a
                                            ' dialog it opens is seen too.
-                                           If seen.Count <= handlers.Length Then
-                                               Dim handler = handlers(seen.Count - 1)
-                                               f.BeginInvoke(Sub() handler(f))
-                                           End If
+                                           ' A dialog past the handlers, or one whose handler
+                                           ' fails, is closed so that the test goes on.
+                                           Dim handler = If(seen.Count <= handlers.Length, handlers(seen.Count - 1), CloseIt)
+                                           f.BeginInvoke(Sub()
+                                                             Try
+                                                                 handler(f)
+                                                             Catch ex As Exception
+                                                                 If failure Is Nothing Then failure = ex
+                                                                 f.Close()
+                                                             End Try
+                                                         End Sub)
                                        End If
                                    Next
                                End Sub
@@ -43,6 +51,7 @@ Module UI
         Finally
             timer.Dispose()
         End Try
+        If failure IsNot Nothing Then Throw New Exception("A dialog's handler failed", failure)
         Return seen
     End Function
 
@@ -98,5 +107,37 @@ Module UI
             bmp.Save(IO.Path.Combine(folder, name), Imaging.ImageFormat.Png)
         End Using
         Return IO.Path.Combine(folder, name)
+    End Function
+End Module
+
+Module Pictures
+    ''' <summary>
+    ''' The mean brightness of a picture, from 0 to 1.
+    ''' </summary>
+    Function Mean(picture As Image) As Double
+        Dim bmp As New Bitmap(picture)
+        Dim sum As Double
+        For y = 0 To bmp.Height - 1 Step 4
+            For x = 0 To bmp.Width - 1 Step 4
+                sum += bmp.GetPixel(x, y).GetBrightness()
+            Next
+        Next
+        Return sum / (((bmp.Width + 3) \ 4) * ((bmp.Height + 3) \ 4))
+    End Function
+
+    ''' <summary>
+    ''' Opens an editor from the main form on a picture, as the Foto or Firma button does, and
+    ''' answers it and the dialogs it opens with the handlers given, once it has finished showing.
+    ''' </summary>
+    Function Edit(main As FotoFirma, button As Button, picture As String, ParamArray handlers As Action(Of Form)()) As List(Of Form)
+        main.Img.Image = Image.FromFile(picture)
+        main.FotoP.Enabled = True
+        main.FirmaP.Enabled = True
+        Dim editor = handlers(0)
+        handlers(0) = Sub(f)
+                          Assert.True(PumpUntil(Function() Not f.Controls("MsgW").Visible))
+                          editor(f)
+                      End Sub
+        Return WithDialogs(Sub() button.PerformClick(), handlers)
     End Function
 End Module
