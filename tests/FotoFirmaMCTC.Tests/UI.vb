@@ -24,10 +24,11 @@ Module UI
     Function WithDialogs(action As Action, ParamArray handlers As Action(Of Form)()) As List(Of Form)
         Dim seen As New List(Of Form)
         Dim failure As Exception = Nothing
+        Dim already As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Dim timer As New Timer With {.Interval = 100}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                       If f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f) Then
+                                       If f.Modal AndAlso f.Visible AndAlso Not seen.Contains(f) AndAlso Not already.Contains(f) Then
                                            seen.Add(f)
                                            ' Answered from the dialog's own message loop, so that a
                                            ' dialog it opens is seen too.
