@@ -13,3 +13,12 @@ Public Class StartTests
         End Try
     End Sub
 End Class
+
+Public Class ExitTests
+    <Fact>
+    Sub EsciClosesTheMainForm()
+        Dim main = OpenMain()
+        main.EsciP.PerformClick()
+        Assert.True(main.IsDisposed)
+    End Sub
+End Class
