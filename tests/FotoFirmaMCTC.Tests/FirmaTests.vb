@@ -9,14 +9,10 @@ Public Class FirmaTests
                  Sub(f)
                      Dim firma = CType(f, FirmaGest)
                      Dim before = Mean(firma.Imgd.Image)
-                     firma.tbLum.Value = -6
-                     Raise(firma.tbLum, "OnScroll", EventArgs.Empty)
-                     Raise(firma.tbLum, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                     Slide(firma.tbLum, -6)
                      Dim darker = Mean(firma.Imgd.Image)
                      Assert.True(darker < before - 0.05, $"{before} -> {darker}")
-                     firma.tbContr.Value = 8
-                     Raise(firma.tbContr, "OnScroll", EventArgs.Empty)
-                     Raise(firma.tbContr, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                     Slide(firma.tbContr, 8)
                      Assert.NotEqual(darker, Mean(firma.Imgd.Image))
                      firma.EsciP.PerformClick()
                  End Sub)

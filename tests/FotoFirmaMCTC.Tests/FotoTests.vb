@@ -14,14 +14,10 @@ Public Class FotoTests
                      Assert.True(foto.Pbi.Image.Width > 400 AndAlso foto.Pbi.Image.Height > 300)
 
                      Dim before = Mean(foto.Imgd.Image)
-                     foto.tbLum.Value = 6
-                     Raise(foto.tbLum, "OnScroll", EventArgs.Empty)
-                     Raise(foto.tbLum, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                     Slide(foto.tbLum, 6)
                      Dim brighter = Mean(foto.Imgd.Image)
                      Assert.True(brighter > before + 0.05, $"{before} -> {brighter}")
-                     foto.tbContr.Value = -8
-                     Raise(foto.tbContr, "OnScroll", EventArgs.Empty)
-                     Raise(foto.tbContr, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                     Slide(foto.tbContr, -8)
                      Assert.NotEqual(brighter, Mean(foto.Imgd.Image))
                      foto.EsciP.PerformClick()
                  End Sub)

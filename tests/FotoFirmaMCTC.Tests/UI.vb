@@ -84,6 +84,15 @@ Module UI
     End Sub
 
     ''' <summary>
+    ''' Moves a slider as the user drags it and lets it go.
+    ''' </summary>
+    Sub Slide(bar As TrackBar, value As Integer)
+        bar.Value = value
+        Raise(bar, "OnScroll", EventArgs.Empty)
+        Raise(bar, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+    End Sub
+
+    ''' <summary>
     ''' Shows the main form as the program does, through My.Forms, and waits until it is shown.
     ''' </summary>
     Function OpenMain() As FotoFirma
