@@ -5,8 +5,6 @@
 Public Class WebCam
 
     Private WithEvents cam As New DSCamCapture
-    Private ultimo As Bitmap
-    Private ReadOnly blocco As New Object
 
     Private Sub WebCam_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Not cam.Open(My.Settings.WCname, My.Settings.WCres) Then
@@ -15,21 +13,22 @@ Public Class WebCam
         End If
     End Sub
 
-    ' Frames arrive on the camera's thread: the last one is kept and the preview is updated on
-    ' the form's thread.
+    ' Frames arrive on the camera's thread and are shown on the form's thread.
     Private Sub cam_NewFrame(frame As Bitmap) Handles cam.NewFrame
         Dim copia As Bitmap = CType(frame.Clone, Bitmap)
-        SyncLock blocco
-            ultimo = copia
-        End SyncLock
-        If Me.IsHandleCreated Then Me.BeginInvoke(Sub() Me.Anteprima.Image = copia)
+        If Me.IsHandleCreated Then Me.BeginInvoke(Sub() Mostra(copia))
+    End Sub
+
+    ' The preview holds the last frame; the one before it is freed.
+    Private Sub Mostra(frame As Bitmap)
+        Dim vecchia As Image = Me.Anteprima.Image
+        Me.Anteprima.Image = frame
+        If vecchia IsNot Nothing Then vecchia.Dispose()
     End Sub
 
     Private Sub AcquisisciP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AcquisisciP.Click
-        SyncLock blocco
-            If ultimo Is Nothing Then Exit Sub
-            ultimo.Save(Velvanor.App.Path & "FILE.PNG", System.Drawing.Imaging.ImageFormat.Png)
-        End SyncLock
+        If Me.Anteprima.Image Is Nothing Then Exit Sub
+        Me.Anteprima.Image.Save(Velvanor.App.Path & "FILE.PNG", System.Drawing.Imaging.ImageFormat.Png)
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
 
