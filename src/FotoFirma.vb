@@ -124,7 +124,15 @@ Public Class FotoFirma
                     data(i) = data(i) Xor &HFF
                 Next
                 Dim stream As New System.IO.MemoryStream(data)
-                Dim bmpImage As New Bitmap(stream)
+                Dim bmpImage As Bitmap
+                Try
+                    bmpImage = System.Drawing.Image.FromStream(stream)
+                Catch ex As Exception
+                    Me.msgW.Visible = False
+                    MessageBox.Show("Formato immagine non riconosciuto", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Me.Pulsanti(True)
+                    Exit Sub
+                End Try
                 If bmpImage.Width <= 1000 Then
                     ' Narrow images keep the server's original bytes and format, even though the
                     ' file name ends in .png.
@@ -141,11 +149,13 @@ Public Class FotoFirma
                     bmpTarget.Save(Filename, System.Drawing.Imaging.ImageFormat.Png)
                     bmpTarget.Dispose()
                 End If
+                bmpImage.Dispose()
         End Select
         Try
-            Dim fs As New System.IO.FileStream(Filename, System.IO.FileMode.Open, IO.FileAccess.Read)
+            ' The image keeps reading its stream, so it gets a copy of the file in memory that it
+            ' holds for as long as it lives, and the file itself is closed at once.
+            Dim fs As New System.IO.MemoryStream(My.Computer.FileSystem.ReadAllBytes(Filename))
             Me.Img.Image = System.Drawing.Image.FromStream(fs)
-            fs.Close()
         Catch ex As Exception
             Me.msgW.Visible = False
             MessageBox.Show("Formato immagine non riconosciuto", "", MessageBoxButtons.OK, MessageBoxIcon.Error)

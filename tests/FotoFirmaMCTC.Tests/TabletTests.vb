@@ -52,6 +52,12 @@ Public Class TabletTests
             Assert.StartsWith("Errore connessione al server", MessageText(dialogs(0)))
             Assert.Null(main.Img.Image)
 
+            MySettings.Default.Tablet = "T0"
+            IO.File.WriteAllText(IO.Path.Combine(server.Folder, "T0.txt"), "non è un'immagine")
+            dialogs = WithDialogs(Sub() main.ScannerP3.PerformClick(), CloseIt)
+            Assert.Equal("Formato immagine non riconosciuto", MessageText(dialogs(0)))
+            Assert.True(main.ScannerP3.Enabled AndAlso Not main.msgW.Visible)
+
             MySettings.Default.Tablet = Signature("T1", 400, 100)
             dialogs = WithDialogs(Sub() main.ScannerP3.PerformClick())
             Assert.Empty(dialogs)
