@@ -101,7 +101,7 @@ Public Class FotoGest
 
         RuotaImmagine()
         LuminositaContrasto()
-        Pbi.Image = bmpLC.Clone
+        CancellaRettangolo()
 
         '-----------------------------------------------------------
         ' cerca dimensione dell'oggetto da pannellare
@@ -152,11 +152,13 @@ Public Class FotoGest
         ' ImageMagick's Rotate enlarges the canvas for angles that are not multiples of 90, so
         ' bmpZR can be larger than bmpZ.
         bmpZR = MagickImage1.ToBitmap
+        MagickImage1.Dispose()
     End Sub
 
     Private Sub LuminositaContrasto()
         Dim MagickImage1 As ImageMagick.MagickImage
 
+        If IsNothing(bmpLC) = False Then bmpLC.Dispose()
         If tbLum.Value = 0 And tbContr.Value = 0 Then
             bmpLC = CType(bmpZR.Clone, Bitmap)
             Exit Sub
@@ -168,11 +170,14 @@ Public Class FotoGest
         MagickImage1.BrightnessContrast(New ImageMagick.Percentage(tbLum.Value * 5), New ImageMagick.Percentage(tbContr.Value * 5))
 
         bmpLC = MagickImage1.ToBitmap
+        MagickImage1.Dispose()
     End Sub
 
 
     Private Sub CancellaRettangolo()
+        Dim Vecchia As Image = Pbi.Image
         Pbi.Image = CType(bmpLC.Clone, Bitmap)
+        If IsNothing(Vecchia) = False Then Vecchia.Dispose()
     End Sub
 
     Private Sub Pbe_Scroll(sender As Object, e As ScrollEventArgs) Handles Pbe.Scroll
@@ -199,7 +204,10 @@ Public Class FotoGest
         ' stay out of the crop.
         g.DrawImageUnscaledAndClipped(bmpLC, New Rectangle(-Rect.X + oXY.X, -Rect.Y + oXY.Y, B.Width + Rect.X - oXY.X, B.Height + Rect.Y - oXY.Y))
 
+        g.Dispose()
+        Dim Vecchia As Image = Imgd.Image
         Imgd.Image = B
+        If IsNothing(Vecchia) = False Then Vecchia.Dispose()
         Imgd.Refresh()
 
         Azione = 0
@@ -724,8 +732,8 @@ nuova_richiesta:
     End Sub
 
     ''' <summary>
-    ''' Scrolling brightness or contrast only repaints the image. The rectangle and the crop are
-    ''' redrawn when the slider is released.
+    ''' Dragging brightness or contrast only repaints the image. The rectangle and the crop are
+    ''' redrawn when the slider is released, or at once when a key or the wheel moves it.
     ''' </summary>
     Private Sub track_MouseUp(sender As Object, e As MouseEventArgs) Handles tbLum.MouseUp, tbContr.MouseUp
         Azione = 1
@@ -735,26 +743,28 @@ nuova_richiesta:
 
     Private Sub tbLum_Scroll(sender As Object, e As EventArgs) Handles tbLum.Scroll
         LuminositaContrasto()
-        Pbi.Image = bmpLC.Clone
+        CancellaRettangolo()
+        If Control.MouseButtons = Windows.Forms.MouseButtons.None Then track_MouseUp(Nothing, Nothing)
     End Sub
 
     Private Sub tbContr_Scroll(sender As Object, e As EventArgs) Handles tbContr.Scroll
         LuminositaContrasto()
-        Pbi.Image = bmpLC.Clone
+        CancellaRettangolo()
+        If Control.MouseButtons = Windows.Forms.MouseButtons.None Then track_MouseUp(Nothing, Nothing)
     End Sub
 
 
     Private Sub btnLum0_Click(sender As Object, e As EventArgs) Handles btnLum0.Click
         tbLum.Value = 0
         LuminositaContrasto()
-        Pbi.Image = bmpLC.Clone
+        CancellaRettangolo()
         track_MouseUp(Nothing, Nothing)
     End Sub
 
     Private Sub btnCont0_Click(sender As Object, e As EventArgs) Handles btnCont0.Click
         tbContr.Value = 0
         LuminositaContrasto()
-        Pbi.Image = bmpLC.Clone
+        CancellaRettangolo()
         track_MouseUp(Nothing, Nothing)
     End Sub
 
@@ -784,6 +794,7 @@ nuova_richiesta:
         Dim Middle As Integer
         Middle = Rect.X + Rect.Width / 2
         g.DrawLine(Pens.Red, Rect.X - oXY.X + Rect.Width \ 2, Rect.Y - oXY.Y, Rect.X - oXY.X + Rect.Width \ 2, Rect.Y - oXY.Y + Rect.Height)
+        g.Dispose()
 
         Pbi.Refresh()
     End Sub
@@ -796,6 +807,7 @@ nuova_richiesta:
 
         MagickImage1 = New ImageMagick.MagickImage(bmpZR)
         MagickImage1.BrightnessContrast(New ImageMagick.Percentage(5), New ImageMagick.Percentage(5))
+        MagickImage1.Dispose()
 
 
         ' The browser comes from FotoFirma.wb, and TestP_Click reuses whatever page it already
@@ -981,7 +993,7 @@ nuova_verifica:
 
 
         LuminositaContrasto()
-        Pbi.Image = bmpLC.Clone
+        CancellaRettangolo()
 
         ' Refreshes Imgd.Image from the adjusted bitmap. The next pass encodes Imgd.Image, so
         ' without this call the same photo would be sent again.

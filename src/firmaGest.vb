@@ -62,7 +62,7 @@ Public Class FirmaGest
 
         ' Pbi shows a clone, so the red outline lands on the copy and bmpLC stays clean as the
         ' crop source.
-        Pbi.Image = CType(bmpLC.Clone, Drawing.Bitmap)
+        CancellaRettangolo()
         mW = Pbi.Width
         mH = Pbi.Height
         ' mW and mH are the visible part of the image: Pbi autosizes to the image, clipped to the
@@ -101,6 +101,7 @@ Public Class FirmaGest
     End Sub
     Private Sub LuminositaContrasto()
         ' Trackbar range is -10 to 10; times 5 gives -50% to +50%.
+        If bmpLC IsNot Nothing Then bmpLC.Dispose()
         If tbLum.Value = 0 And tbContr.Value = 0 Then
             'non faccio lavorare immagemagick per nulla e velocizzo
             bmpLC = CType(bmpZR.Clone, Bitmap)
@@ -109,6 +110,7 @@ Public Class FirmaGest
         Dim magicImage As New ImageMagick.MagickImage(bmpZR)
         magicImage.BrightnessContrast(New ImageMagick.Percentage(tbLum.Value * 5), New ImageMagick.Percentage(tbContr.Value * 5))
         bmpLC = magicImage.ToBitmap
+        magicImage.Dispose()
     End Sub
     Private Sub DisegnaRettangolo()
         ' AutoScrollPosition reads back negative, so subtracting it adds the scroll offset and
@@ -127,10 +129,13 @@ Public Class FirmaGest
             g.DrawLine(Pens.Red, Rect.X + 1 - oXY.X, Rect.Y + i - oXY.Y, _
                                  Rect.X - oXY.X + 1 + i, Rect.Y - oXY.Y)
         Next
+        g.Dispose()
         Pbi.Refresh()
     End Sub
     Private Sub CancellaRettangolo()
+        Dim vecchia As Image = Pbi.Image
         Pbi.Image = CType(bmpLC.Clone, Bitmap)
+        If vecchia IsNot Nothing Then vecchia.Dispose()
     End Sub
     Private Sub Pbe_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles Pbe.Scroll
         Azione = 1
@@ -150,8 +155,11 @@ Public Class FirmaGest
             g.DrawImageUnscaledAndClipped(bmpLC, _
                        New Rectangle(-Rect.X + oXY.X, -Rect.Y + oXY.Y, _
                        Temp.Width + Rect.X - oXY.X, Temp.Height + Rect.Y - oXY.Y))
+            g.Dispose()
 
+            Dim vecchia As Image = Imgd.Image
             Imgd.Image = CType(Temp, Drawing.Bitmap)
+            If vecchia IsNot Nothing Then vecchia.Dispose()
             Imgd.Refresh()
             Azione = 0
         End If
@@ -372,6 +380,7 @@ Public Class FirmaGest
         Application.DoEvents()
         Dim magicImage As New ImageMagick.MagickImage(bmpZR)
         magicImage.BrightnessContrast(New ImageMagick.Percentage(5), New ImageMagick.Percentage(5))
+        magicImage.Dispose()
         MsgW.Visible = False
     End Sub
 
@@ -383,14 +392,16 @@ Public Class FirmaGest
 
     Private Sub tbLum_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbLum.Scroll
         ' Only the preview is rebuilt while dragging; outline and crop are redrawn in
-        ' track_MouseUp.
+        ' track_MouseUp, at once when a key or the wheel moves the slider.
         LuminositaContrasto()
-        Pbi.Image = CType(bmpLC.Clone, Bitmap)
+        CancellaRettangolo()
+        If Control.MouseButtons = Windows.Forms.MouseButtons.None Then track_MouseUp(Nothing, Nothing)
     End Sub
 
     Private Sub tbContr_Scroll(ByVal sender As Object, ByVal e As System.EventArgs) Handles tbContr.Scroll
         LuminositaContrasto()
-        Pbi.Image = CType(bmpLC.Clone, Bitmap)
+        CancellaRettangolo()
+        If Control.MouseButtons = Windows.Forms.MouseButtons.None Then track_MouseUp(Nothing, Nothing)
     End Sub
 
     Private Sub btnLum0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLum0.Click
@@ -398,14 +409,14 @@ Public Class FirmaGest
         ' track_MouseUp redraws outline and crop.
         tbLum.Value = 0
         LuminositaContrasto()
-        Pbi.Image = CType(bmpLC.Clone, Bitmap)
+        CancellaRettangolo()
         track_MouseUp(Nothing, Nothing)
     End Sub
 
     Private Sub btnCont0_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCont0.Click
         tbContr.Value = 0
         LuminositaContrasto()
-        Pbi.Image = CType(bmpLC.Clone, Bitmap)
+        CancellaRettangolo()
         track_MouseUp(Nothing, Nothing)
     End Sub
 End Class

@@ -8,6 +8,7 @@ Imports System.Runtime.InteropServices
 Namespace ImageMagick
 
     Public Class MagickImage
+        Implements IDisposable
         Private ReadOnly picture As IMagickImage(Of Byte)
 
         Shared Sub New()
@@ -36,6 +37,10 @@ Namespace ImageMagick
                 End Using
             End Using
         End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            picture.Dispose()
+        End Sub
     End Class
 
     ' The native library carries its own copy of GLib. Loaded the way Mono loads it, its calls go to

@@ -93,6 +93,16 @@ Module UI
     End Sub
 
     ''' <summary>
+    ''' Drags the rectangle in the middle of the picture a few pixels, as the user does with the mouse.
+    ''' </summary>
+    Sub Drag(picture As PictureBox)
+        Dim x = picture.Width \ 2, y = picture.Height \ 2
+        Raise(picture, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+        Raise(picture, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x + 5, y + 5, 0))
+        Raise(picture, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x + 5, y + 5, 0))
+    End Sub
+
+    ''' <summary>
     ''' Shows the main form as the program does, through My.Forms, and waits until it is shown.
     ''' </summary>
     Function OpenMain() As FotoFirma
