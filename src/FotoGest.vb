@@ -539,6 +539,7 @@ Public Class FotoGest
         End Try
 
         Dim r As HtmlElement = Nothing    'risultato/errore
+        Dim Ripetuto As Boolean = False
 nuova_richiesta:
 
         If ActionURL = "" Then
@@ -618,12 +619,13 @@ nuova_richiesta:
         End If
 
         ' A missing result together with a portal error message is treated as a lost session. The
-        ' form address is cleared and the login runs again before the upload. Each such reply
-        ' repeats the whole cycle.
+        ' form address is cleared and the login runs again before the upload, once: a second such
+        ' reply ends in the communication error below.
         r = wb.Document.GetElementById("elenco-1")      'se manca il risultato si ripete l'accesso al portale
         If r Is Nothing Then
             Dim errore As HtmlElement = WBextension.SelectElement(wb.Document.Body, "div", "class", "portlet-msg-error")
-            If errore IsNot Nothing Then
+            If errore IsNot Nothing And Not Ripetuto Then
+                Ripetuto = True
                 ActionURL = ""
                 GoTo nuova_richiesta
             End If
@@ -932,6 +934,11 @@ nuova_verifica:
         End If
 
         Dim r As HtmlElement = wb.Document.GetElementById("elenco-1")
+        If r Is Nothing Then
+            EnableDisable(True)
+            MessageBox.Show("Errore di comunicazione con il portale", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         s = r.GetElementsByTagName("P")(0).InnerText
         If s = "La foto risulta essere conforme alle direttive ICAO" Then
             EnableDisable(True)
