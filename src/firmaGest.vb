@@ -34,7 +34,7 @@ Public Class FirmaGest
     Dim tolLum As New ToolTip()
     Dim tolCon As New ToolTip()
 
-    Private Sub FotoGest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FirmaGest_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         help.Text = "Utilizzare la barra di scorrimento verticale ed orizzontale per centrare " & _
           "l'immagine in modo approssimativo, poi spostare " & _
           "e/o ridimensionare il rettangolo per ritagliare esattamente la porzione di immagine " & _
@@ -72,14 +72,14 @@ Public Class FirmaGest
         'se il rettangolo è maggiore allo schermo lo ridimensiono
         Rect.Width = mW * percentuale
         Rect.Height = mH * percentuale
-        Dim Temp As Single = CSng(Rect.Width / Rect.Height)
+        Dim Proporzione As Single = CSng(Rect.Width / Rect.Height)
 
         ' Forces a 5:1 ratio, close to the 706 x 138 output box. Example: visible 1000 x 400 gives
         ' 900 x 360, ratio 2.5, so height becomes 180, and centering puts it at X 50, Y 110.
-        If Temp > 5.0F Then
+        If Proporzione > 5.0F Then
             'se è piutttosto allargato lo stringo un pò
             Rect.Width = Rect.Height * 5
-        ElseIf Temp < 5.0F Then
+        ElseIf Proporzione < 5.0F Then
             'se è piutttosto allungato lo allargo un pò
             Rect.Height = Rect.Width / 5
         End If
@@ -150,15 +150,15 @@ Public Class FirmaGest
             ' DrawRectangle covers Width+1 by Height+1 pixels, so the crop takes the outline's
             ' pixel positions too. The offset moves the rectangle's image position to the origin;
             ' the pixels come from bmpLC, never from the outlined Pbi image.
-            Dim Temp As New Bitmap(Rect.Width + 1, Rect.Height + 1)
-            Dim g As Graphics = Graphics.FromImage(Temp)
+            Dim Ritaglio As New Bitmap(Rect.Width + 1, Rect.Height + 1)
+            Dim g As Graphics = Graphics.FromImage(Ritaglio)
             g.DrawImageUnscaledAndClipped(bmpLC, _
                        New Rectangle(-Rect.X + oXY.X, -Rect.Y + oXY.Y, _
-                       Temp.Width + Rect.X - oXY.X, Temp.Height + Rect.Y - oXY.Y))
+                       Ritaglio.Width + Rect.X - oXY.X, Ritaglio.Height + Rect.Y - oXY.Y))
             g.Dispose()
 
             Dim vecchia As Image = Imgd.Image
-            Imgd.Image = CType(Temp, Drawing.Bitmap)
+            Imgd.Image = Ritaglio
             If vecchia IsNot Nothing Then vecchia.Dispose()
             Imgd.Refresh()
             Azione = 0
@@ -372,7 +372,7 @@ Public Class FirmaGest
         Me.Close()
     End Sub
 
-    Private Sub FotoGest_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+    Private Sub FirmaGest_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
         'Che sbornamagia
         Me.Refresh()
         ' Lets MsgW paint before the blocking Magick.NET call; the message is hidden only after
