@@ -447,8 +447,8 @@ Public Class FotoGest
         i = 100
         Do
             SaveJpegWithCompression(DibResult, Velvanor.App.Path & "temp.jpg", i)
-            Dim StreamSalvata As New FileInfo(Velvanor.App.Path & "temp.jpg")
-            If StreamSalvata.Length < 35000 Then Exit Do
+            Dim FileSalvato As New FileInfo(Velvanor.App.Path & "temp.jpg")
+            If FileSalvato.Length < 35000 Then Exit Do
             i -= 1
         Loop
 
@@ -793,8 +793,6 @@ nuova_richiesta:
         olx = (Rect.Width - Rect.Width * percentuale) / 2
         oly = (Rect.Height - Rect.Height * percentuale) / 2
         g.DrawEllipse(Pens.Red, Rect.X - oXY.X + olx, Rect.Y - oXY.Y + oly, Rect.Width * percentuale, Rect.Height * percentuale)
-        Dim Middle As Integer
-        Middle = Rect.X + Rect.Width / 2
         g.DrawLine(Pens.Red, Rect.X - oXY.X + Rect.Width \ 2, Rect.Y - oXY.Y, Rect.X - oXY.X + Rect.Width \ 2, Rect.Y - oXY.Y + Rect.Height)
         g.Dispose()
 
