@@ -4,9 +4,6 @@ Public Class FotoFirma
     Private PulsFF As Boolean
     Private Declare Function TWAIN_AcquireToFilename Lib "EZTW32.DLL" (ByVal hwndApp As Integer, ByVal sFile As String) As Integer
     Private Filename As String
-    Private ImgF As Boolean
-    Private FotoF As Boolean
-    Private FirmaF As Boolean
     Public wb As New System.Windows.Forms.WebBrowser()
     Private Sub Pulsanti(ByVal Vedi As Boolean)
         ' Pulsanti(False) saves FotoP's state so that Pulsanti(True) re-enables Foto and Firma
@@ -28,7 +25,7 @@ Public Class FotoFirma
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
         ' Applies to the whole process: a certificate passes only when there are no policy errors.
         ServicePointManager.ServerCertificateValidationCallback = _
-            Function(senders As [Object], certificate As X509Certificate, chain As X509Chain, sslPolicyErrors As SslPolicyErrors) sslPolicyErrors = SslPolicyErrors.None
+            Function(senders As Object, certificate As X509Certificate, chain As X509Chain, sslPolicyErrors As SslPolicyErrors) sslPolicyErrors = SslPolicyErrors.None
         System.Environment.CurrentDirectory = Velvanor.App.Path
         MagickNET.SetGhostscriptDirectory(Velvanor.App.Path())
         Dim bp As Bitmap = New Bitmap(My.Resources.foto)
