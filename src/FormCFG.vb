@@ -3,7 +3,6 @@ Imports AForge.Video.DirectShow
 Public Class FormCFG
 
     Private WithEvents cam As New DSCamCapture
-    Dim CAMERA As VideoCaptureDevice
     Dim videoDevices As FilterInfoCollection
 
 
@@ -49,9 +48,9 @@ Public Class FormCFG
         ' The resolution list is filled by WCname_SelectedIndexChanged, so videoDevices must be
         ' assigned before a camera is selected below.
         WCres.Items.Clear()
-        For Each VideoCaptureDevice As FilterInfo In videoDevices
+        For Each VideoDeviceInfo As FilterInfo In videoDevices
             ' Compilo la combo della WC
-            WCname.Items.Add(VideoCaptureDevice.Name)
+            WCname.Items.Add(VideoDeviceInfo.Name)
         Next
         ' Setting Text or SelectedIndex raises SelectedIndexChanged, which fills the resolution
         ' list. With no cameras, both lists stay empty.
@@ -99,15 +98,15 @@ Public Class FormCFG
 
         ' Cerco la webcam SELEZIONATA e analizzo le risoluzioni disponibili
         WCres.Items.Clear()
-        For Each VideoCaptureDevice As FilterInfo In videoDevices
+        For Each VideoDeviceInfo As FilterInfo In videoDevices
             ' Devices are matched by display name, so with duplicate names the first device found
             ' is used.
-            If VideoCaptureDevice.Name = WCname.Text Then
-                Dim VideoDevice As New VideoCaptureDevice(VideoCaptureDevice.MonikerString)
-                Dim VideoResolutionList As VideoCapabilities
-                For Each VideoResolutionList In VideoDevice.VideoCapabilities
+            If VideoDeviceInfo.Name = WCname.Text Then
+                Dim VideoDevice As New VideoCaptureDevice(VideoDeviceInfo.MonikerString)
+                Dim VideoResolution As VideoCapabilities
+                For Each VideoResolution In VideoDevice.VideoCapabilities
                     ' Compilo la combo della risoluzione WC
-                    Dim res As String = VideoResolutionList.FrameSize.Width.ToString & "x" & VideoResolutionList.FrameSize.Height.ToString
+                    Dim res As String = VideoResolution.FrameSize.Width.ToString & "x" & VideoResolution.FrameSize.Height.ToString
                     ' Entries look like "640x480" and must match the saved WCres text exactly to
                     ' be restored.
                     WCres.Items.Add(res)
