@@ -7,17 +7,18 @@ Public Class PortalTests
         MySettings.Default.Password = "segreta"
         Dim main = OpenMain()
         Try
-            Dim messages As New List(Of String)
-            Edit(main, main.FotoP, PictureFile(300, 400),
-                 Sub(f)
-                     Dim foto = CType(f, FotoGest)
-                     messages.Add(MessageText(WithDialogs(Sub() foto.TestP.PerformClick(), CloseIt).Single()))
-                     MySettings.Default.Username = "utente"
-                     MySettings.Default.Password = " "
-                     messages.Add(MessageText(WithDialogs(Sub() foto.bAutomatico.PerformClick(), CloseIt).Single()))
-                     foto.EsciP.PerformClick()
-                 End Sub)
-            Assert.Equal({"Username del portale non configurato", "Password del portale non configurato"}, messages)
+            Dim dialogs = Edit(main, main.FotoP, PictureFile(300, 400),
+                               Sub(f)
+                                   Dim foto = CType(f, FotoGest)
+                                   foto.TestP.PerformClick()
+                                   MySettings.Default.Username = "utente"
+                                   MySettings.Default.Password = " "
+                                   foto.bAutomatico.PerformClick()
+                                   foto.EsciP.PerformClick()
+                               End Sub,
+                               CloseIt, CloseIt)
+            Assert.Equal({"Username del portale non configurato", "Password del portale non configurato"},
+                         dialogs.Skip(1).Select(AddressOf MessageText))
         Finally
             main.Dispose()
         End Try
